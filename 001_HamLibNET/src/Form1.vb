@@ -5,7 +5,7 @@ Imports System.ComponentModel
 Imports System.IO
 
 Public Class Form1
-    Dim WithEvents rig As New rigAPI(Application.ProductName)
+    Dim WithEvents rig As New rigapi.rigAPI(Application.ProductName)
 
 
 #Region "Class variables"
@@ -94,7 +94,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub rig_OnUpdate(status As rigAPI.struRadioResults) Handles rig.OnUpdate
+    Private Sub rig_OnUpdate(status As rigapi.rigAPI.struRadioResults) Handles rig.OnUpdate
         ' The getter re-reads rig.Connected, so updates that arrive after a disconnect are
         ' dropped.
         If RigConnect Then

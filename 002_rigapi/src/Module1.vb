@@ -58,7 +58,7 @@ Module Module1
     ''' Each mode is one bit, so a set of modes is built with Or and tested with And; NONE is 0 and
     ''' matches no bit.
     ''' </summary>
-    Public Enum RMode_t As Integer
+    Public Enum RMode_t As Long
         RIG_MODE_NONE = 0            ' re-select last mode until a mode is setup with the facility
         RIG_MODE_AM = (1 << 0)       ' Amplitude Modulation
         RIG_MODE_CW = (1 << 1)       ' CW "normal" sideband
@@ -91,10 +91,10 @@ Module Module1
         RIG_MODE_AMN = (1 << 29)     ' 9kHz variant of AM for broadcast
         RIG_MODE_PSK = (1 << 30)     ' PSK modulation
         ''' <summary>
-        ''' In a 32-bit Integer 1 &lt;&lt; 31 is -2147483648, the sign bit, so this member is
-        ''' negative.
+        ''' Hamlib's rmode_t is 64 bits wide, so the enum is Long and this member is 2147483648,
+        ''' not the negative sign bit of a 32-bit Integer.
         ''' </summary>
-        RIG_MODE_PSKR = (1 << 31)    ' PSK (C-band control channel) modulation reversed
+        RIG_MODE_PSKR = (1L << 31)    ' PSK (C-band control channel) modulation reversed
     End Enum
     <DllImport(rigapi, EntryPoint:="rig_set_mode", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_set_mode(RIGptr As IntPtr, vfo As UInteger, mode As RMode_t, width As Int64) As <MarshalAs(UnmanagedType.I4)> Integer
@@ -118,7 +118,7 @@ Module Module1
         "RTTYR", ' RTTY "reverse" sideband
         "AMS",   ' Amplitude Modulation Synchronous
         "PKTLSB", ' Packet/Digital LSB mode (dedicated mode)
-        "PSKUSB", ' Packet/Digital USB mode (dedicated mode)
+        "PKTUSB", ' Packet/Digital USB mode (dedicated mode)
         "PKTFM", ' Packet/Digital FM mode (dedicated mode)
         "ECSSUSB", ' Exalted Carrier Single Sideband USB
         "ECSSLSB", ' Exalted Carrier Single Sideband LSB
@@ -225,6 +225,6 @@ Module Module1
     ''' Returns the mode bit for a name such as "USB", which can be converted with CType to RMode_t.
     ''' </summary>
     <DllImport(rigapi, EntryPoint:="rig_parse_mode", CallingConvention:=CallingConvention.Cdecl)>
-    Public Function rig_parse_mode(<MarshalAs(UnmanagedType.LPStr)> mode As String) As <MarshalAs(UnmanagedType.I4)> Integer
+    Public Function rig_parse_mode(<MarshalAs(UnmanagedType.LPStr)> mode As String) As Long
     End Function
 End Module

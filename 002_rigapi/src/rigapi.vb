@@ -883,7 +883,7 @@ Public Class rigAPI
 	Public Event OnPoll()
 	Public Event OnUpdate(ByVal status As struRadioResults)
 
-	Public Enum RMode_t
+	Public Enum RMode_t As Long
 		RIG_MODE_NONE = 0 ' Dummy value for indicating that mode setting is not supported
 		RIG_MODE_AM = (1 << 0) ' AM
 		RIG_MODE_CW = (1 << 1) ' CW
@@ -917,7 +917,7 @@ Public Class rigAPI
 		RIG_MODE_DCR = (1 << 28) ' DCR DSSS, Phase Shift Keyed, Spectral Efficient
 		RIG_MODE_AMN = (1 << 29) ' AM narrow
 		RIG_MODE_PSK = (1 << 30) ' PSK
-		RIG_MODE_PSKR = (1 << 31) ' PSK reverse
+		RIG_MODE_PSKR = (1L << 31) ' PSK reverse
 	End Enum
 
 	Private rig_index As Integer
@@ -1077,7 +1077,7 @@ Public Class rigAPI
 				Dim rs As New rigdef
 				rs.rignumber = Integer.Parse(r.Substring(0, 8).Trim)
 				rs.manufacture = r.Substring(8, 23).Trim
-				rs.model = r.Substring(23, 24).Trim
+				rs.model = r.Substring(31, 24).Trim
 				rs.version = r.Substring(55, 16).Trim
 				rs.status = r.Substring(71).Trim
 				rigdefs.Add(rs)

@@ -1,0 +1,153 @@
+Imports Xunit
+
+''' <summary>
+''' The jobs of the main window, through rigAPI as Form1 uses it, on rigctld's Dummy rig.
+''' </summary>
+<Collection("rig")>
+Public Class RigJobTests
+
+    <Fact>
+    Public Sub Connect_ShowsBackendAndLists_DisconnectCloses()
+        RigServer.Rigctl("T Main 0 S Main 0 Main")
+        Dim rig As rigapi.rigAPI = RigServer.NewRig()
+        Dim backend As String = ""
+        Dim vfos As List(Of String) = Nothing
+        Dim modes As List(Of String) = Nothing
+        Dim states As New List(Of Boolean)
+        AddHandler rig.OnBackend, Sub(mfr, model, version, status) backend = mfr + " " + model + " " + status
+        AddHandler rig.OnVFOList, Sub(v) vfos = New List(Of String)(v)
+        AddHandler rig.OnModeList, Sub(m) modes = New List(Of String)(m)
+        AddHandler rig.RigConnected, Sub(s) states.Add(s)
+
+        Assert.Equal(rigapi.rigAPI.RigError.OK, rig.open())
+        Assert.True(rig.Connected)
+        rig.close()
+
+        Assert.False(rig.Connected)
+        Assert.Equal("Hamlib NET rigctl Stable", backend)
+        Assert.Equal({"VFOA", "VFOB"}, vfos.Take(2))
+        Assert.Contains("USB", modes)
+        Assert.Equal({True, False}, states)
+    End Sub
+
+    <Fact>
+    Public Sub Poll_ReportsTheRigsState()
+        Dim rig As rigapi.rigAPI = RigServer.OpenRig()
+        Try
+            RigServer.Rigctl("F Main 7074000 F Sub 14074000 M Main USB 0 M Sub CW 0 S Main 1 Sub T Main 1")
+            Dim s = RigServer.WaitUpdate(rig, Function(u) u.TXState)
+            Assert.Equal(7074000L, s.FreqA)
+            Assert.Equal(14074000L, s.FreqB)
+            Assert.Equal("USB", s.ModeA)
+            Assert.Equal("CW", s.ModeB)
+            Assert.True(s.SpliState)
+        Finally
+            rig.close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SetFreq_TunesAAndB()
+        Dim rig As rigapi.rigAPI = RigServer.OpenRig()
+        Try
+            rig.SetFreq(CDbl(7074500L), 0)
+            rig.SetFreq(CDbl(14074000L), 1)
+            RigServer.WaitUpdate(rig, Function(u) u.FreqA = 7074500 AndAlso u.FreqB = 14074000)
+        Finally
+            rig.close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SetMode_SetsAAndB()
+        Dim rig As rigapi.rigAPI = RigServer.OpenRig()
+        Try
+            rig.SetMode("USB", 0)
+            rig.SetMode("CW", 1)
+            RigServer.WaitUpdate(rig, Function(u) u.ModeA = "USB" AndAlso u.ModeB = "CW")
+        Finally
+            rig.close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SwapAndCopy_MoveFrequencyAndMode()
+        Dim rig As rigapi.rigAPI = RigServer.OpenRig()
+        Try
+            rig.SetMode("USB", 0)
+            RigServer.WaitUpdate(rig, Function(u) u.ModeA = "USB")
+
+            rig.VFOSWAP()
+            RigServer.WaitUpdate(rig, Function(u) u.FreqA = 146000000 AndAlso u.ModeA = "FM" AndAlso u.FreqB = 145000000 AndAlso u.ModeB = "USB")
+
+            rig.VFOAA2VFOB()
+            RigServer.WaitUpdate(rig, Function(u) u.FreqB = 146000000 AndAlso u.ModeB = "FM")
+
+            rig.SetFreq(7074000, 1)
+            rig.SetMode("CW", 1)
+            RigServer.WaitUpdate(rig, Function(u) u.FreqB = 7074000 AndAlso u.ModeB = "CW")
+            rig.VFOB2VFOA()
+            RigServer.WaitUpdate(rig, Function(u) u.FreqA = 7074000 AndAlso u.ModeA = "CW")
+        Finally
+            rig.close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Ptt_TogglesTransmit()
+        Dim rig As rigapi.rigAPI = RigServer.OpenRig()
+        Try
+            rig.Rig_TX = 1
+            RigServer.WaitUpdate(rig, Function(u) u.TXState)
+            rig.Rig_TX = 0
+            RigServer.WaitUpdate(rig, Function(u) Not u.TXState)
+        Finally
+            rig.close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Split_TogglesSplit()
+        Dim rig As rigapi.rigAPI = RigServer.OpenRig()
+        Try
+            ' Split picks its command from the receive VFO of the last poll.
+            RigServer.WaitUpdate(rig, Function(u) True)
+            rig.Split = True
+            RigServer.WaitUpdate(rig, Function(u) u.SpliState)
+            rig.Split = False
+            RigServer.WaitUpdate(rig, Function(u) Not u.SpliState)
+        Finally
+            rig.close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RigCaps_HoldsTheCapabilityDump()
+        Dim rig As rigapi.rigAPI = RigServer.OpenRig()
+        rig.close()
+        Dim lines As String() = rig.GetRigCaps()
+        Assert.Contains("Model name:" + vbTab + "NET rigctl", lines)
+        Assert.Contains(lines, Function(l) l.StartsWith("Mode list: AM CW USB"))
+    End Sub
+
+    ''' <summary>
+    ''' Probing sets every mode on A, PSKR (bit 31) included, then restores A's mode; the rig has
+    ''' to answer in step afterwards.
+    ''' </summary>
+    <Fact>
+    Public Sub AutoModes_ProbeTheOpenRig()
+        Dim modes As List(Of String) = Nothing
+        Dim rig As rigapi.rigAPI = RigServer.NewRig(autoModes:=True)
+        RigServer.Rigctl("T Main 0 S Main 0 Main M Main FM 0 M Sub FM 0")
+        AddHandler rig.OnModeList, Sub(m) modes = New List(Of String)(m)
+        Assert.Equal(rigapi.rigAPI.RigError.OK, rig.open())
+        Try
+            Assert.Contains("PKTUSB", modes)
+            Assert.Contains("PSKR", modes)
+            rig.SetMode("PKTUSB", 1)
+            RigServer.WaitUpdate(rig, Function(u) u.ModeA = "FM" AndAlso u.ModeB = "PKTUSB")
+        Finally
+            rig.close()
+        End Try
+    End Sub
+End Class
