@@ -8,7 +8,6 @@ Public Class RigJobTests
 
     <Fact>
     Public Sub Connect_ShowsBackendAndLists_DisconnectCloses()
-        RigServer.Rigctl("T Main 0 S Main 0 Main")
         Dim rig As rigapi.rigAPI = RigServer.NewRig()
         Dim backend As String = ""
         Dim vfos As List(Of String) = Nothing
@@ -138,7 +137,7 @@ Public Class RigJobTests
     Public Sub AutoModes_ProbeTheOpenRig()
         Dim modes As List(Of String) = Nothing
         Dim rig As rigapi.rigAPI = RigServer.NewRig(autoModes:=True)
-        RigServer.Rigctl("T Main 0 S Main 0 Main M Main FM 0 M Sub FM 0")
+        RigServer.Reset()
         AddHandler rig.OnModeList, Sub(m) modes = New List(Of String)(m)
         Assert.Equal(rigapi.rigAPI.RigError.OK, rig.open())
         Try

@@ -57,10 +57,17 @@ Public Class RigServer
     End Function
 
     ''' <summary>
-    ''' Puts the rig back to A 145 MHz FM, B 146 MHz FM, receive, no split, and opens a rigAPI on it.
+    ''' Puts the rig back to A 145 MHz FM, B 146 MHz FM, receive, no split.
+    ''' </summary>
+    Public Shared Sub Reset()
+        Rigctl("T Main 0 S Main 0 Main F Main 145000000 F Sub 146000000 M Main FM 0 M Sub FM 0")
+    End Sub
+
+    ''' <summary>
+    ''' Resets the rig and opens a rigAPI on it.
     ''' </summary>
     Public Shared Function OpenRig(Optional autoModes As Boolean = False) As rigapi.rigAPI
-        Rigctl("T Main 0 S Main 0 Main F Main 145000000 F Sub 146000000 M Main FM 0 M Sub FM 0")
+        Reset()
         Dim rig As rigapi.rigAPI = NewRig(autoModes)
         Assert.Equal(rigapi.rigAPI.RigError.OK, rig.open())
         Return rig
