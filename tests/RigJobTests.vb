@@ -105,6 +105,41 @@ Public Class RigJobTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The poll and the window's setters share one Hamlib handle; PTT clicked while polling must
+    ''' not mix their replies.
+    ''' </summary>
+    <Fact>
+    Public Sub Ptt_WhilePolling_UpdatesStayTrue()
+        Dim updates = RigServer.UpdatesWhile(Sub(rig) rig.Rig_TX = If(rig.Rig_TX = 0, 1S, 0S))
+        Assert.NotEmpty(updates)
+        Assert.All(updates, Sub(u) Assert.Equal({"145000000 USB", "146000000 FM"}, {u.FreqA & " " & u.ModeA, u.FreqB & " " & u.ModeB}))
+    End Sub
+
+    ''' <summary>
+    ''' A swap is four commands: no poll may see it half done.
+    ''' </summary>
+    <Fact>
+    Public Sub Swap_WhilePolling_ShowsOnlyWholeSwaps()
+        Dim updates = RigServer.UpdatesWhile(Sub(rig) rig.VFOSWAP())
+        Assert.NotEmpty(updates)
+        Dim states As String() = {"145000000 USB 146000000 FM", "146000000 FM 145000000 USB"}
+        Assert.All(updates, Sub(u) Assert.Contains(u.FreqA & " " & u.ModeA & " " & u.FreqB & " " & u.ModeB, states))
+    End Sub
+
+    ''' <summary>
+    ''' A poll that runs while the setter waits for the rig must not replace the value it sends.
+    ''' </summary>
+    <Fact>
+    Public Sub SetFreq_WhilePolling_SendsTheNewValue()
+        Dim freq As Double = 7074000
+        RigServer.UpdatesWhile(Sub(rig)
+                                   freq = If(freq = 7074000, 14074000, 7074000)
+                                   rig.SetFreq(freq, 0)
+                                   Assert.Equal(freq, rig.Rig_Frequency_Main)
+                               End Sub)
+    End Sub
+
     <Fact>
     Public Sub Split_TogglesSplit()
         Dim rig As rigapi.rigAPI = RigServer.OpenRig()

@@ -74,6 +74,39 @@ Public Class RigServer
     End Function
 
     ''' <summary>
+    ''' Opens the rig with A at 145 MHz USB and B at 146 MHz FM, runs the action again and again
+    ''' for 3.5 seconds while it polls, closes it and returns the updates of that time. A message
+    ''' box is closed and fails the test.
+    ''' </summary>
+    Public Shared Function UpdatesWhile(action As Action(Of rigapi.rigAPI)) As List(Of rigapi.rigAPI.struRadioResults)
+        Dim rig As rigapi.rigAPI = OpenRig()
+        Dim updates As New Concurrent.ConcurrentQueue(Of rigapi.rigAPI.struRadioResults)
+        Dim boxes As Integer = 0
+        Dim closer As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler closer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.OfType(Of Form)().Where(Function(x) x.Visible).ToList()
+                                        boxes += 1
+                                        f.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        Try
+            rig.SetMode("USB", 0)
+            WaitUpdate(rig, Function(u) u.ModeA = "USB")
+            AddHandler rig.OnUpdate, Sub(u) updates.Enqueue(u)
+            Dim watch As Stopwatch = Stopwatch.StartNew()
+            While watch.ElapsedMilliseconds < 3500
+                action(rig)
+            End While
+        Finally
+            closer.Dispose()
+            rig.close()
+        End Try
+        Assert.Equal(0, boxes)
+        Return updates.ToList()
+    End Function
+
+    ''' <summary>
     ''' Waits up to five seconds for a poll whose results pass the check, and returns them.
     ''' </summary>
     Public Shared Function WaitUpdate(rig As rigapi.rigAPI, check As Func(Of rigapi.rigAPI.struRadioResults, Boolean)) As rigapi.rigAPI.struRadioResults

@@ -10,6 +10,9 @@ Public Class rigAPI
 	''' </summary>
 	Dim polltimer As System.Timers.Timer = New System.Timers.Timer(1000)
 	WithEvents OpenTimer As System.Timers.Timer = New System.Timers.Timer(10)
+	' The poll's pool thread and the UI thread's setters, copies and close take turns on RIG_P
+	' under this lock.
+	Private RigLock As New Object
 
 
 	Public Property Rig_NetAddress As String
@@ -221,12 +224,16 @@ Public Class rigAPI
 			Return fRigFrequency_Main
 		End Get
 		Set(ByVal freq As Double)
-			fRigFrequency_Main = freq
+			Dim res As Integer
+			SyncLock RigLock
+				fRigFrequency_Main = freq
 
-			' 67108864 is the value VFO2String names MAIN, and 33554432 the one it names SUB. The
-			' cached field is updated before the call, so after a failure it holds the requested
-			' frequency until the next poll overwrites it.
-			Dim res = rig_set_freq(RIG_P, 67108864, fRigFrequency_Main)
+				' 67108864 is the value VFO2String names MAIN, and 33554432 the one it names SUB. The
+				' cached field is updated before the call, so after a failure it holds the requested
+				' frequency until the next poll overwrites it. Both are under the lock, so a poll
+				' can't overwrite the field between the two.
+				res = rig_set_freq(RIG_P, 67108864, fRigFrequency_Main)
+			End SyncLock
 			If (res <> 0) Then
 				Dim errmsg As String = GetErrorMessage(CType(res, RigError))
 				MessageBox.Show(errmsg)
@@ -239,9 +246,12 @@ Public Class rigAPI
 			Return fRigFrequency_Sub
 		End Get
 		Set(ByVal freq As Double)
-			fRigFrequency_Sub = freq
+			Dim res As Integer
+			SyncLock RigLock
+				fRigFrequency_Sub = freq
 
-			Dim res = rig_set_freq(RIG_P, 33554432, fRigFrequency_Sub)
+				res = rig_set_freq(RIG_P, 33554432, fRigFrequency_Sub)
+			End SyncLock
 			If (res <> 0) Then
 				Dim errmsg As String = GetErrorMessage(CType(res, RigError))
 				MessageBox.Show(errmsg)
@@ -255,10 +265,13 @@ Public Class rigAPI
 			Return fRigMode_Main
 		End Get
 		Set(ByVal rmode As RMode_t)
-			fRigMode_Main = rmode
+			Dim res As Integer
+			SyncLock RigLock
+				fRigMode_Main = rmode
 
 
-			Dim res = rig_set_mode(RIG_P, 67108864, fRigMode_Main, 0)
+				res = rig_set_mode(RIG_P, 67108864, fRigMode_Main, 0)
+			End SyncLock
 
 			If (res <> 0) Then
 				Dim errmsg As String = GetErrorMessage(CType(res, RigError))
@@ -274,10 +287,13 @@ Public Class rigAPI
 			Return fRigMode_Sub
 		End Get
 		Set(ByVal rmode As RMode_t)
-			fRigMode_Sub = rmode
+			Dim res As Integer
+			SyncLock RigLock
+				fRigMode_Sub = rmode
 
 
-			Dim res = rig_set_mode(RIG_P, 33554432, fRigMode_Sub, 0)
+				res = rig_set_mode(RIG_P, 33554432, fRigMode_Sub, 0)
+			End SyncLock
 
 			If (res <> 0) Then
 				Dim errmsg As String = GetErrorMessage(CType(res, RigError))
@@ -345,7 +361,9 @@ Public Class rigAPI
 		Set(value As Short)
 			ftx = value
 			' The request always targets MAIN.
-			rig_set_ptt(RIG_P, 67108864, ftx) ' 1 = TX request, 0 = RX request
+			SyncLock RigLock
+				rig_set_ptt(RIG_P, 67108864, ftx) ' 1 = TX request, 0 = RX request
+			End SyncLock
 		End Set
 
 	End Property
@@ -359,19 +377,21 @@ Public Class rigAPI
 			' RXVFO holds whatever the last poll read. 1 or MAIN counts as the main side, and 2 or
 			' SUB as the sub side. For any other value no command goes to the rig, yet fsplit
 			' still changes.
-			If (RXVFO = 1) Or (RXVFO = 67108864) Then
-				If value Then
-					rig_set_split_vfo(RIG_P, 67108864, split_t.RIG_SPLIT_ON, 33554432)
-				Else
-					rig_set_split_vfo(RIG_P, 67108864, split_t.RIG_SPLIT_OFF, 67108864)
+			SyncLock RigLock
+				If (RXVFO = 1) Or (RXVFO = 67108864) Then
+					If value Then
+						rig_set_split_vfo(RIG_P, 67108864, split_t.RIG_SPLIT_ON, 33554432)
+					Else
+						rig_set_split_vfo(RIG_P, 67108864, split_t.RIG_SPLIT_OFF, 67108864)
+					End If
+				ElseIf (RXVFO = 2) Or (RXVFO = 33554432) Then
+					If value Then
+						rig_set_split_vfo(RIG_P, 33554432, split_t.RIG_SPLIT_ON, 67108864)
+					Else
+						rig_set_split_vfo(RIG_P, 33554432, split_t.RIG_SPLIT_OFF, 2)
+					End If
 				End If
-			ElseIf (RXVFO = 2) Or (RXVFO = 33554432) Then
-				If value Then
-					rig_set_split_vfo(RIG_P, 33554432, split_t.RIG_SPLIT_ON, 67108864)
-				Else
-					rig_set_split_vfo(RIG_P, 33554432, split_t.RIG_SPLIT_OFF, 2)
-				End If
-			End If
+			End SyncLock
 		End Set
 	End Property
 	Public ReadOnly Property RXVFO As UInteger
@@ -436,8 +456,10 @@ Public Class rigAPI
 			' later poll uses it. RigConnected(False) is raised even if closing throws.
 			fstate = False
 			polltimer.Stop()
-			rig_close(RIG_P)
-			rig_cleanup(RIG_P)
+			SyncLock RigLock
+				rig_close(RIG_P)
+				rig_cleanup(RIG_P)
+			End SyncLock
 
 			Connected = False
 
@@ -728,42 +750,44 @@ Public Class rigAPI
 		Dim splitMode As split_t
 		Dim ptt As Integer
 
-		' close clears fstate before stopping the timer, so a tick that still fires after closing
-		' leaves here without using the handle.
-		If Not fstate Then
-			Exit Sub
-		End If
+		SyncLock RigLock
+			' close clears fstate before stopping the timer, so a tick that still fires after closing
+			' leaves here without using the handle.
+			If Not fstate Then
+				Exit Sub
+			End If
 
-		RIG_RESULT = rig_get_freq(RIG_P, 67108864, ft)
-		RIG_RESULT = rig_get_mode(RIG_P, 67108864, mo, w)
-		RIG_RESULT = rig_get_vfo(RIG_P, frxvfo)
-		RIG_RESULT = rig_get_split_vfo(RIG_P, 67108864, splitMode, ftxvfo)
+			RIG_RESULT = rig_get_freq(RIG_P, 67108864, ft)
+			RIG_RESULT = rig_get_mode(RIG_P, 67108864, mo, w)
+			RIG_RESULT = rig_get_vfo(RIG_P, frxvfo)
+			RIG_RESULT = rig_get_split_vfo(RIG_P, 67108864, splitMode, ftxvfo)
 
-		fRigFrequency_Main = ft
-		fRigMode_Main = mo
+			fRigFrequency_Main = ft
+			fRigMode_Main = mo
 
-		str.ModeA = ModeToString(mo)
-		' FreqA and FreqB are Long, so the Double frequency is rounded to whole hertz; 14074000.6
-		' becomes 14074001.
-		str.FreqA = ft
-		str.VFO = frxvfo
-		If splitMode = split_t.RIG_SPLIT_OFF Then
-			fsplit = False
-		Else
-			fsplit = True
-		End If
-		str.SpliState = fsplit
+			str.ModeA = ModeToString(mo)
+			' FreqA and FreqB are Long, so the Double frequency is rounded to whole hertz; 14074000.6
+			' becomes 14074001.
+			str.FreqA = ft
+			str.VFO = frxvfo
+			If splitMode = split_t.RIG_SPLIT_OFF Then
+				fsplit = False
+			Else
+				fsplit = True
+			End If
+			str.SpliState = fsplit
 
-		RIG_RESULT = rig_get_freq(RIG_P, 33554432, ft)
-		RIG_RESULT = rig_get_mode(RIG_P, 33554432, mo, w)
-		RIG_RESULT = rig_get_ptt(RIG_P, 67108864, ptt)
+			RIG_RESULT = rig_get_freq(RIG_P, 33554432, ft)
+			RIG_RESULT = rig_get_mode(RIG_P, 33554432, mo, w)
+			RIG_RESULT = rig_get_ptt(RIG_P, 67108864, ptt)
 
-		fRigFrequency_Sub = ft
-		fRigMode_Sub = mo
+			fRigFrequency_Sub = ft
+			fRigMode_Sub = mo
 
-		str.FreqB = ft
-		str.ModeB = ModeToString(mo)
-		str.TXState = (ptt <> 0)
+			str.FreqB = ft
+			str.ModeB = ModeToString(mo)
+			str.TXState = (ptt <> 0)
+		End SyncLock
 
 		RaiseEvent OnUpdate(str)
 
@@ -1273,15 +1297,19 @@ Public Class rigAPI
 		' All four cached values are read before any is written, because each setter overwrites
 		' its cache and sends the change to the rig at once. The cached values are those of the
 		' last poll.
-		f = Rig_Frequency_Main
-		m = Rig_Mode_Main
-		f1 = Rig_Frequency_Sub
-		m1 = Rig_Mode_Sub
+		' RigLock is held over the whole swap (the setters take it again), so no poll reports it
+		' half done.
+		SyncLock RigLock
+			f = Rig_Frequency_Main
+			m = Rig_Mode_Main
+			f1 = Rig_Frequency_Sub
+			m1 = Rig_Mode_Sub
 
-		Rig_Frequency_Main = f1
-		Rig_Mode_Main = m1
-		Rig_Frequency_Sub = f
-		Rig_Mode_Sub = m
+			Rig_Frequency_Main = f1
+			Rig_Mode_Main = m1
+			Rig_Frequency_Sub = f
+			Rig_Mode_Sub = m
+		End SyncLock
 
 	End Sub
 
@@ -1291,11 +1319,13 @@ Public Class rigAPI
 		Dim m As RMode_t
 
 		' Frequency is sent before mode, and each setter shows its own message box on failure.
-		f = Rig_Frequency_Main
-		m = Rig_Mode_Main
+		SyncLock RigLock
+			f = Rig_Frequency_Main
+			m = Rig_Mode_Main
 
-		Rig_Frequency_Sub = f
-		Rig_Mode_Sub = m
+			Rig_Frequency_Sub = f
+			Rig_Mode_Sub = m
+		End SyncLock
 
 	End Sub
 
@@ -1305,11 +1335,13 @@ Public Class rigAPI
 		Dim f As Double
 		Dim m As RMode_t
 
-		f = Rig_Frequency_Sub
-		m = Rig_Mode_Sub
+		SyncLock RigLock
+			f = Rig_Frequency_Sub
+			m = Rig_Mode_Sub
 
-		Rig_Frequency_Main = f
-		Rig_Mode_Main = m
+			Rig_Frequency_Main = f
+			Rig_Mode_Main = m
+		End SyncLock
 
 	End Sub
 
