@@ -115,7 +115,6 @@ Public Class ProgramTests
         Assert.Equal("IO error, including open failed", rig.GetErrorMessage(CType(-6, rigapi.rigAPI.RigError)))
         Assert.Equal("Argument out of domain of func", rig.GetErrorMessage(CType(-17, rigapi.rigAPI.RigError)))
         Assert.Equal("OK", rig.GetErrorMessage(rigapi.rigAPI.RigError.OK))
-        ' NotImplemented has no case of its own and falls through to "OK".
-        Assert.Equal("OK", rig.GetErrorMessage(CType(-4, rigapi.rigAPI.RigError)))
+        Assert.Equal("function not implemented, but will be", rig.GetErrorMessage(CType(-4, rigapi.rigAPI.RigError)))
     End Sub
 End Class

@@ -40,6 +40,9 @@ Public Class RigJobTests
             Assert.Equal("USB", s.ModeA)
             Assert.Equal("CW", s.ModeB)
             Assert.True(s.SpliState)
+            ' A wide passband, as WFM has on a real rig, is read whole.
+            RigServer.Rigctl("T Main 0 M Main WFM 230000")
+            RigServer.WaitUpdate(rig, Function(u) u.ModeA = "WFM")
         Finally
             rig.close()
         End Try
@@ -173,13 +176,14 @@ Public Class RigJobTests
         Dim modes As List(Of String) = Nothing
         Dim rig As rigapi.rigAPI = RigServer.NewRig(autoModes:=True)
         RigServer.Reset()
+        RigServer.Rigctl("M Main WFM 230000")
         AddHandler rig.OnModeList, Sub(m) modes = New List(Of String)(m)
         Assert.Equal(rigapi.rigAPI.RigError.OK, rig.open())
         Try
             Assert.Contains("PKTUSB", modes)
             Assert.Contains("PSKR", modes)
             rig.SetMode("PKTUSB", 1)
-            RigServer.WaitUpdate(rig, Function(u) u.ModeA = "FM" AndAlso u.ModeB = "PKTUSB")
+            RigServer.WaitUpdate(rig, Function(u) u.ModeA = "WFM" AndAlso u.ModeB = "PKTUSB")
         Finally
             rig.close()
         End Try

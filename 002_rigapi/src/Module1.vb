@@ -162,7 +162,7 @@ Module Module1
     Public Const RIG_VFO_NONE As UInteger = 0
     Public Const RIG_VFO_A As UInteger = 1
     Public Const RIG_VFO_B As UInteger = 2
-    Public Const RIG_VFO_C As UInteger = 3
+    Public Const RIG_VFO_C As UInteger = 4
     ''' <summary>
     ''' SUB through TX_FLAG are single bits 25 to 30, combined with a VFO by Or; RIG_VFO_CURR
     ''' targets whichever VFO is selected.
@@ -196,17 +196,23 @@ Module Module1
     <DllImport(rigapi, EntryPoint:="rig_set_conf", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_set_conf(RIGptr As IntPtr, Token As Integer, <MarshalAs(UnmanagedType.LPStr)> Zeichen As String) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
+    ''' <summary>
+    ''' The library writes the value into Zeichen, so pass a StringBuilder with room for it.
+    ''' </summary>
     <DllImport(rigapi, EntryPoint:="rig_get_conf", CallingConvention:=CallingConvention.Cdecl)>
-    Public Function rig_get_conf(RIGptr As IntPtr, Token As Integer, <MarshalAs(UnmanagedType.LPStr)> Zeichen As String) As <MarshalAs(UnmanagedType.I4)> Integer
+    Public Function rig_get_conf(RIGptr As IntPtr, Token As Integer, <MarshalAs(UnmanagedType.LPStr)> Zeichen As System.Text.StringBuilder) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
+    ''' <summary>
+    ''' The library keeps the returned string: read it with Marshal.PtrToStringAnsi, do not free it.
+    ''' </summary>
     <DllImport(rigapi, EntryPoint:="rig_get_info", CallingConvention:=CallingConvention.Cdecl)>
-    Public Function rig_get_info(RIGptr As IntPtr) As <MarshalAs(UnmanagedType.LPWStr)> String
+    Public Function rig_get_info(RIGptr As IntPtr) As IntPtr
     End Function
     <DllImport(rigapi, EntryPoint:="rig_get_mem", CallingConvention:=CallingConvention.Cdecl)>
-    Public Function rig_get_mem(RIGptr As IntPtr, ByRef vfo As UInteger, ch As Integer) As <MarshalAs(UnmanagedType.I4)> Integer
+    Public Function rig_get_mem(RIGptr As IntPtr, vfo As UInteger, ByRef ch As Integer) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
     <DllImport(rigapi, EntryPoint:="rig_set_mem", CallingConvention:=CallingConvention.Cdecl)>
-    Public Function rig_set_mem(RIGptr As Integer, ByRef vfo As UInteger, ch As Integer) As <MarshalAs(UnmanagedType.I4)> Integer
+    Public Function rig_set_mem(RIGptr As IntPtr, vfo As UInteger, ch As Integer) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
     <DllImport(rigapi, EntryPoint:="rig_set_split_vfo", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_set_split_vfo(Rigptr As IntPtr, rxvfo As UInteger, split As Integer, txvfo As UInteger) As <MarshalAs(UnmanagedType.I4)> Integer
@@ -218,7 +224,7 @@ Module Module1
     ''' Returned as IntPtr so the marshaler leaves the library's string alone; read it with
     ''' Marshal.PtrToStringAnsi and do not free it.
     ''' </summary>
-    <DllImport(rigapi, EntryPoint:="rig_strrmode", CallingConvention:=CallingConvention.ThisCall)>
+    <DllImport(rigapi, EntryPoint:="rig_strrmode", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_strrmode(mode As RMode_t) As IntPtr
     End Function
     ''' <summary>

@@ -388,7 +388,7 @@ Public Class rigAPI
 					If value Then
 						rig_set_split_vfo(RIG_P, 33554432, split_t.RIG_SPLIT_ON, 67108864)
 					Else
-						rig_set_split_vfo(RIG_P, 33554432, split_t.RIG_SPLIT_OFF, 2)
+						rig_set_split_vfo(RIG_P, 33554432, split_t.RIG_SPLIT_OFF, 33554432)
 					End If
 				End If
 			End SyncLock
@@ -407,7 +407,7 @@ Public Class rigAPI
 	Public Sub GetModes()
 
 		Dim m As RMode_t
-		Dim w As Short
+		Dim w As Int64
 		Dim i As Integer
 
 		RIG_RESULT = rig_get_mode(RIG_P, 67108864, m, w)
@@ -744,7 +744,7 @@ Public Class rigAPI
 	Private Sub poll(ByVal sender As System.Object, ByVal e As ElapsedEventArgs)
 
 		Dim str As New struRadioResults
-		Dim w As Short
+		Dim w As Int64
 		Dim ft As Double
 		Dim mo As RMode_t
 		Dim splitMode As split_t
@@ -1001,8 +1001,7 @@ Public Class rigAPI
 	Public Function GetErrorMessage(ByVal val As RigError) As String
 
 		' Hamlib returns errors as negative numbers, so the absolute value is taken; -5 and 5 both
-		' give the timeout text. OK and any code without a case here, NotImplemented included,
-		' fall through to "OK".
+		' give the timeout text. OK and any code without a case here fall through to "OK".
 		Select Case Math.Abs(val)
 
 			Case RigError.InvalidParameter
@@ -1013,8 +1012,11 @@ Public Class rigAPI
 			Case RigError.MemoryShortage
 				Return "memory shortage"
 
-			Case RigError.FunctionNotAvailable
+			Case RigError.NotImplemented
 				Return "function not implemented, but will be"
+
+			Case RigError.FunctionNotAvailable
+				Return "function not available"
 
 			Case RigError.Timeout
 				Return "communication timed out"
@@ -1237,7 +1239,7 @@ Public Class rigAPI
 			Case 2
 				Return "VFOB"
 
-			Case 3
+			Case 4
 				Return "VFOC"
 
 			Case 33554432
@@ -1348,7 +1350,7 @@ Public Class rigAPI
 
 	Private Function RigGetInfo(ByVal _rig As IntPtr) As String
 
-		Dim s As String = rig_get_info(_rig)
+		Dim s As String = Marshal.PtrToStringAnsi(rig_get_info(_rig))
 
 		Return s
 
