@@ -228,11 +228,10 @@ Public Class rigAPI
 			SyncLock RigLock
 				fRigFrequency_Main = freq
 
-				' 67108864 is the value VFO2String names MAIN, and 33554432 the one it names SUB. The
-				' cached field is updated before the call, so after a failure it holds the requested
-				' frequency until the next poll overwrites it. Both are under the lock, so a poll
-				' can't overwrite the field between the two.
-				res = rig_set_freq(RIG_P, 67108864, fRigFrequency_Main)
+				' The cached field is updated before the call, so after a failure it holds the
+				' requested frequency until the next poll overwrites it. Both are under the lock, so a
+				' poll can't overwrite the field between the two.
+				res = rig_set_freq(RIG_P, RIG_VFO_MAIN, fRigFrequency_Main)
 			End SyncLock
 			If (res <> 0) Then
 				Dim errmsg As String = GetErrorMessage(CType(res, RigError))
@@ -250,7 +249,7 @@ Public Class rigAPI
 			SyncLock RigLock
 				fRigFrequency_Sub = freq
 
-				res = rig_set_freq(RIG_P, 33554432, fRigFrequency_Sub)
+				res = rig_set_freq(RIG_P, RIG_VFO_SUB, fRigFrequency_Sub)
 			End SyncLock
 			If (res <> 0) Then
 				Dim errmsg As String = GetErrorMessage(CType(res, RigError))
@@ -270,7 +269,7 @@ Public Class rigAPI
 				fRigMode_Main = rmode
 
 
-				res = rig_set_mode(RIG_P, 67108864, fRigMode_Main, 0)
+				res = rig_set_mode(RIG_P, RIG_VFO_MAIN, fRigMode_Main, RIG_PASSBAND_NORMAL)
 			End SyncLock
 
 			If (res <> 0) Then
@@ -292,7 +291,7 @@ Public Class rigAPI
 				fRigMode_Sub = rmode
 
 
-				res = rig_set_mode(RIG_P, 33554432, fRigMode_Sub, 0)
+				res = rig_set_mode(RIG_P, RIG_VFO_SUB, fRigMode_Sub, RIG_PASSBAND_NORMAL)
 			End SyncLock
 
 			If (res <> 0) Then
@@ -362,7 +361,7 @@ Public Class rigAPI
 			ftx = value
 			' The request always targets MAIN.
 			SyncLock RigLock
-				rig_set_ptt(RIG_P, 67108864, ftx) ' 1 = TX request, 0 = RX request
+				rig_set_ptt(RIG_P, RIG_VFO_MAIN, ftx) ' 1 = TX request, 0 = RX request
 			End SyncLock
 		End Set
 
@@ -374,21 +373,21 @@ Public Class rigAPI
 		End Get
 		Set(ByVal value As Boolean)
 			fsplit = value
-			' RXVFO holds whatever the last poll read. 1 or MAIN counts as the main side, and 2 or
-			' SUB as the sub side. For any other value no command goes to the rig, yet fsplit
-			' still changes.
+			' RXVFO holds whatever the last poll read. VFO A or MAIN counts as the main side, and
+			' VFO B or SUB as the sub side. For any other value no command goes to the rig, yet
+			' fsplit still changes.
 			SyncLock RigLock
-				If (RXVFO = 1) Or (RXVFO = 67108864) Then
+				If (RXVFO = RIG_VFO_A) Or (RXVFO = RIG_VFO_MAIN) Then
 					If value Then
-						rig_set_split_vfo(RIG_P, 67108864, split_t.RIG_SPLIT_ON, 33554432)
+						rig_set_split_vfo(RIG_P, RIG_VFO_MAIN, split_t.RIG_SPLIT_ON, RIG_VFO_SUB)
 					Else
-						rig_set_split_vfo(RIG_P, 67108864, split_t.RIG_SPLIT_OFF, 67108864)
+						rig_set_split_vfo(RIG_P, RIG_VFO_MAIN, split_t.RIG_SPLIT_OFF, RIG_VFO_MAIN)
 					End If
-				ElseIf (RXVFO = 2) Or (RXVFO = 33554432) Then
+				ElseIf (RXVFO = RIG_VFO_B) Or (RXVFO = RIG_VFO_SUB) Then
 					If value Then
-						rig_set_split_vfo(RIG_P, 33554432, split_t.RIG_SPLIT_ON, 67108864)
+						rig_set_split_vfo(RIG_P, RIG_VFO_SUB, split_t.RIG_SPLIT_ON, RIG_VFO_MAIN)
 					Else
-						rig_set_split_vfo(RIG_P, 33554432, split_t.RIG_SPLIT_OFF, 33554432)
+						rig_set_split_vfo(RIG_P, RIG_VFO_SUB, split_t.RIG_SPLIT_OFF, RIG_VFO_SUB)
 					End If
 				End If
 			End SyncLock
@@ -410,7 +409,7 @@ Public Class rigAPI
 		Dim w As Int64
 		Dim i As Integer
 
-		RIG_RESULT = rig_get_mode(RIG_P, 67108864, m, w)
+		RIG_RESULT = rig_get_mode(RIG_P, RIG_VFO_MAIN, m, w)
 
 		modes.Clear()
 		modes_t.Clear()
@@ -425,14 +424,14 @@ Public Class rigAPI
 		For Each value As RMode_t In values
 			' Each mode is probed by actually setting it on MAIN, and only the modes the rig
 			' accepts are kept. The mode read before the loop is restored after it.
-			RIG_RESULT = rig_set_mode(RIG_P, 67108864, value, 0)
+			RIG_RESULT = rig_set_mode(RIG_P, RIG_VFO_MAIN, value, RIG_PASSBAND_NORMAL)
 			If RIG_RESULT = RigError.OK Then
 				modes.Add(str_RMode_t(i))
 				modes_t.Add(value)
 			End If
 			i = i + 1
 		Next
-		RIG_RESULT = rig_set_mode(RIG_P, 67108864, m, 0)
+		RIG_RESULT = rig_set_mode(RIG_P, RIG_VFO_MAIN, m, RIG_PASSBAND_NORMAL)
 		RaiseEvent OnModeList(modes)
 
 
@@ -689,10 +688,10 @@ Public Class rigAPI
 		' than 250 ticks means the open took over about 2.5 seconds. The result is then forced to
 		' Timeout even if rig_open returned OK, and the handle is closed below.
 		If OpenCtr > 250 Then
-			RIG_RESULT = rigAPI.RigError.Timeout
+			RIG_RESULT = RigError.Timeout
 		End If
 
-		If (RIG_RESULT = rigAPI.RigError.OK) Then
+		If (RIG_RESULT = RigError.OK) Then
 
 			fstate = True
 			' With AutoModes on, ProcessCaps skipped the caps mode list, so the list is built here
@@ -757,10 +756,10 @@ Public Class rigAPI
 				Exit Sub
 			End If
 
-			RIG_RESULT = rig_get_freq(RIG_P, 67108864, ft)
-			RIG_RESULT = rig_get_mode(RIG_P, 67108864, mo, w)
+			RIG_RESULT = rig_get_freq(RIG_P, RIG_VFO_MAIN, ft)
+			RIG_RESULT = rig_get_mode(RIG_P, RIG_VFO_MAIN, mo, w)
 			RIG_RESULT = rig_get_vfo(RIG_P, frxvfo)
-			RIG_RESULT = rig_get_split_vfo(RIG_P, 67108864, splitMode, ftxvfo)
+			RIG_RESULT = rig_get_split_vfo(RIG_P, RIG_VFO_MAIN, splitMode, ftxvfo)
 
 			fRigFrequency_Main = ft
 			fRigMode_Main = mo
@@ -777,9 +776,9 @@ Public Class rigAPI
 			End If
 			str.SpliState = fsplit
 
-			RIG_RESULT = rig_get_freq(RIG_P, 33554432, ft)
-			RIG_RESULT = rig_get_mode(RIG_P, 33554432, mo, w)
-			RIG_RESULT = rig_get_ptt(RIG_P, 67108864, ptt)
+			RIG_RESULT = rig_get_freq(RIG_P, RIG_VFO_SUB, ft)
+			RIG_RESULT = rig_get_mode(RIG_P, RIG_VFO_SUB, mo, w)
+			RIG_RESULT = rig_get_ptt(RIG_P, RIG_VFO_MAIN, ptt)
 
 			fRigFrequency_Sub = ft
 			fRigMode_Sub = mo
@@ -1230,34 +1229,34 @@ Public Class rigAPI
 
 		Select Case _vfo
 
-			Case 0
+			Case RIG_VFO_NONE
 				Return "NONE"
 
-			Case 1
+			Case RIG_VFO_A
 				Return "VFOA"
 
-			Case 2
+			Case RIG_VFO_B
 				Return "VFOB"
 
-			Case 4
+			Case RIG_VFO_C
 				Return "VFOC"
 
-			Case 33554432
+			Case RIG_VFO_SUB
 				Return "SUB"
 
-			Case 67108864
+			Case RIG_VFO_MAIN
 				Return "MAIN"
 
-			Case 134217728
+			Case RIG_VFO_VFO
 				Return "VFO"
 
-			Case 268435456
+			Case RIG_VFO_MEM
 				Return "MEM"
 
-			Case 536870912
+			Case RIG_VFO_CURR
 				Return "CURRENT"
 
-			Case 1073741824
+			Case RIG_VFO_TX_FLAG
 				Return "TXFLAG"
 
 		End Select
