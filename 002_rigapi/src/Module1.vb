@@ -5,7 +5,7 @@ Module Module1
     ''' Every import below binds to this absolute path; the library loads on the first call, so a
     ''' missing file raises DllNotFoundException then, not at startup.
     ''' </summary>
-    Const rigapi As String = "c:\hamlib\bin\libhamlib-4.dll"
+    Const libhamlib As String = "c:\hamlib\bin\libhamlib-4.dll"
 
     ''' <summary>
     ''' Values run 0 to 5 in this order; convert with CUInt when passing one to rig_set_debug.
@@ -18,7 +18,7 @@ Module Module1
         RIG_DEBUG_VERBOSE
         RIG_DEBUG_TRACE
     End Enum
-    <DllImport(rigapi, EntryPoint:="rig_set_debug", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_set_debug", CallingConvention:=CallingConvention.Cdecl)>
     Public Sub rig_set_debug(debug_level As UInteger)
     End Sub
     ''' <summary>
@@ -26,32 +26,32 @@ Module Module1
     ''' Order is rig_init, rig_open, other calls, rig_close, then rig_cleanup, which frees the
     ''' handle.
     ''' </summary>
-    <DllImport(rigapi, EntryPoint:="rig_init", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_init", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_init(rig_model As Integer) As IntPtr
     End Function
     ''' <summary>
     ''' Like the other Integer-returning calls, 0 means success and a negative value is a Hamlib
     ''' error code.
     ''' </summary>
-    <DllImport(rigapi, EntryPoint:="rig_open", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_open", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_open(RIGptr As IntPtr) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
-    <DllImport(rigapi, EntryPoint:="rig_close", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_close", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_close(RIGptr As IntPtr) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
-    <DllImport(rigapi, EntryPoint:="rig_cleanup", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_cleanup", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_cleanup(RIGptr As IntPtr) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
     ''' <summary>
     ''' The frequency is in hertz, so 14.074 MHz is passed as 14074000.0.
     ''' </summary>
-    <DllImport(rigapi, EntryPoint:="rig_set_freq", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_set_freq", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_set_freq(RIGptr As IntPtr, vfo As UInteger, freq As Double) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
     ''' <summary>
     ''' freq is written by the library and only holds a value when the call returns 0.
     ''' </summary>
-    <DllImport(rigapi, EntryPoint:="rig_get_freq", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_get_freq", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_get_freq(RIGptr As IntPtr, vfo As UInteger, ByRef freq As Double) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
     ''' <summary>
@@ -96,10 +96,10 @@ Module Module1
         ''' </summary>
         RIG_MODE_PSKR = (1L << 31)    ' PSK (C-band control channel) modulation reversed
     End Enum
-    <DllImport(rigapi, EntryPoint:="rig_set_mode", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_set_mode", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_set_mode(RIGptr As IntPtr, vfo As UInteger, mode As RMode_t, width As Int64) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
-    <DllImport(rigapi, EntryPoint:="rig_get_mode", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_get_mode", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_get_mode(RIGptr As IntPtr, vfo As UInteger, ByRef mode As RMode_t, ByRef width As Int64) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
     ''' <summary>
@@ -153,11 +153,11 @@ Module Module1
         RIG_SPLIT_ON
     End Enum
 
-    <DllImport(rigapi, EntryPoint:="rig_set_vfo", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_set_vfo", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_set_vfo(RIGptr As IntPtr, vfo As UInteger) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
-    <DllImport(rigapi, EntryPoint:="rig_get_vfo", CallingConvention:=CallingConvention.Cdecl)>
-    Public Function rig_get_vfo(IntPtr As IntPtr, ByRef vfo As UInteger) As <MarshalAs(UnmanagedType.I4)> Integer
+    <DllImport(libhamlib, EntryPoint:="rig_get_vfo", CallingConvention:=CallingConvention.Cdecl)>
+    Public Function rig_get_vfo(RIGptr As IntPtr, ByRef vfo As UInteger) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
     Public Const RIG_VFO_NONE As UInteger = 0
     Public Const RIG_VFO_A As UInteger = 1
@@ -180,57 +180,57 @@ Module Module1
     ''' <summary>
     ''' ptt 0 releases transmit and 1 keys it.
     ''' </summary>
-    <DllImport(rigapi, EntryPoint:="rig_set_ptt", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_set_ptt", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_set_ptt(RIGptr As IntPtr, vfo As UInteger, ptt As Integer) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
-    <DllImport(rigapi, EntryPoint:="rig_get_ptt", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_get_ptt", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_get_ptt(RIGptr As IntPtr, vfo As UInteger, ByRef ptt As Integer) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
     ''' <summary>
     ''' Returns the token that rig_set_conf and rig_get_conf take for a configuration name, sent as
     ''' an ANSI string.
     ''' </summary>
-    <DllImport(rigapi, EntryPoint:="rig_token_lookup", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_token_lookup", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_token_lookup(RIGptr As IntPtr, <MarshalAs(UnmanagedType.LPStr)> TokenLookup As String) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
-    <DllImport(rigapi, EntryPoint:="rig_set_conf", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_set_conf", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_set_conf(RIGptr As IntPtr, Token As Integer, <MarshalAs(UnmanagedType.LPStr)> Zeichen As String) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
     ''' <summary>
     ''' The library writes the value into Zeichen, so pass a StringBuilder with room for it.
     ''' </summary>
-    <DllImport(rigapi, EntryPoint:="rig_get_conf", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_get_conf", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_get_conf(RIGptr As IntPtr, Token As Integer, <MarshalAs(UnmanagedType.LPStr)> Zeichen As System.Text.StringBuilder) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
     ''' <summary>
     ''' The library keeps the returned string: read it with Marshal.PtrToStringAnsi, do not free it.
     ''' </summary>
-    <DllImport(rigapi, EntryPoint:="rig_get_info", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_get_info", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_get_info(RIGptr As IntPtr) As IntPtr
     End Function
-    <DllImport(rigapi, EntryPoint:="rig_get_mem", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_get_mem", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_get_mem(RIGptr As IntPtr, vfo As UInteger, ByRef ch As Integer) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
-    <DllImport(rigapi, EntryPoint:="rig_set_mem", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_set_mem", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_set_mem(RIGptr As IntPtr, vfo As UInteger, ch As Integer) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
-    <DllImport(rigapi, EntryPoint:="rig_set_split_vfo", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_set_split_vfo", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_set_split_vfo(Rigptr As IntPtr, rxvfo As UInteger, split As Integer, txvfo As UInteger) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
-    <DllImport(rigapi, EntryPoint:="rig_get_split_vfo", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_get_split_vfo", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_get_split_vfo(Rigptr As IntPtr, rxvfo As Integer, ByRef split As split_t, ByRef txvfo As Integer) As <MarshalAs(UnmanagedType.I4)> Integer
     End Function
     ''' <summary>
     ''' Returned as IntPtr so the marshaler leaves the library's string alone; read it with
     ''' Marshal.PtrToStringAnsi and do not free it.
     ''' </summary>
-    <DllImport(rigapi, EntryPoint:="rig_strrmode", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_strrmode", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_strrmode(mode As RMode_t) As IntPtr
     End Function
     ''' <summary>
     ''' Returns the mode bit for a name such as "USB", which can be converted with CType to RMode_t.
     ''' </summary>
-    <DllImport(rigapi, EntryPoint:="rig_parse_mode", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport(libhamlib, EntryPoint:="rig_parse_mode", CallingConvention:=CallingConvention.Cdecl)>
     Public Function rig_parse_mode(<MarshalAs(UnmanagedType.LPStr)> mode As String) As Long
     End Function
 End Module
