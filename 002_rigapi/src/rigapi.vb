@@ -335,8 +335,8 @@ Public Class rigAPI
 			fRigModelName = GetSetting("HamLib_" & AppName, "RigSettings", "RigModelName", fRigModelName)
 			Return fRigModelName
 		End Get
-		Set(ByVal modelanme As String)
-			fRigModelName = modelanme
+		Set(ByVal modelname As String)
+			fRigModelName = modelname
 			SaveSetting("HamLib_" & AppName, "RigSettings", "RigModelName", fRigModelName)
 		End Set
 	End Property
@@ -1349,9 +1349,7 @@ Public Class rigAPI
 
 	Private Function RigGetInfo(ByVal _rig As IntPtr) As String
 
-		Dim s As String = Marshal.PtrToStringAnsi(rig_get_info(_rig))
-
-		Return s
+		Return Marshal.PtrToStringAnsi(rig_get_info(_rig))
 
 	End Function
 
