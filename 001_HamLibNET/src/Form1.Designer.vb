@@ -28,7 +28,7 @@ Partial Class Form1
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
         Me.lblRadioMFR = New System.Windows.Forms.Label()
         Me.lblRadioModel = New System.Windows.Forms.Label()
-        Me.lblRadioSatus = New System.Windows.Forms.Label()
+        Me.lblRadioStatus = New System.Windows.Forms.Label()
         Me.lblRadioVersion = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
@@ -89,7 +89,7 @@ Partial Class Form1
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
         Me.TableLayoutPanel1.Controls.Add(Me.lblRadioMFR, 0, 1)
         Me.TableLayoutPanel1.Controls.Add(Me.lblRadioModel, 1, 1)
-        Me.TableLayoutPanel1.Controls.Add(Me.lblRadioSatus, 2, 1)
+        Me.TableLayoutPanel1.Controls.Add(Me.lblRadioStatus, 2, 1)
         Me.TableLayoutPanel1.Controls.Add(Me.lblRadioVersion, 3, 1)
         Me.TableLayoutPanel1.Controls.Add(Me.Label1, 0, 0)
         Me.TableLayoutPanel1.Controls.Add(Me.Label2, 1, 0)
@@ -130,18 +130,18 @@ Partial Class Form1
         Me.lblRadioModel.TabIndex = 1
         Me.lblRadioModel.Text = "Dummy"
         '
-        'lblRadioSatus
+        'lblRadioStatus
         '
-        Me.lblRadioSatus.Anchor = System.Windows.Forms.AnchorStyles.None
-        Me.lblRadioSatus.AutoSize = True
-        Me.lblRadioSatus.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblRadioSatus.ForeColor = System.Drawing.Color.Blue
-        Me.lblRadioSatus.Location = New System.Drawing.Point(199, 26)
-        Me.lblRadioSatus.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
-        Me.lblRadioSatus.Name = "lblRadioSatus"
-        Me.lblRadioSatus.Size = New System.Drawing.Size(57, 19)
-        Me.lblRadioSatus.TabIndex = 2
-        Me.lblRadioSatus.Text = "Stable"
+        Me.lblRadioStatus.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.lblRadioStatus.AutoSize = True
+        Me.lblRadioStatus.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblRadioStatus.ForeColor = System.Drawing.Color.Blue
+        Me.lblRadioStatus.Location = New System.Drawing.Point(199, 26)
+        Me.lblRadioStatus.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.lblRadioStatus.Name = "lblRadioStatus"
+        Me.lblRadioStatus.Size = New System.Drawing.Size(57, 19)
+        Me.lblRadioStatus.TabIndex = 2
+        Me.lblRadioStatus.Text = "Stable"
         '
         'lblRadioVersion
         '
@@ -557,7 +557,7 @@ Partial Class Form1
     Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
     Friend WithEvents lblRadioMFR As Label
     Friend WithEvents lblRadioModel As Label
-    Friend WithEvents lblRadioSatus As Label
+    Friend WithEvents lblRadioStatus As Label
     Friend WithEvents lblRadioVersion As Label
     Friend WithEvents Label1 As Label
     Friend WithEvents Label2 As Label

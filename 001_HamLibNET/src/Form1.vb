@@ -60,7 +60,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btnConfig.Click
+    Private Sub btnConfig_Click(sender As Object, e As EventArgs) Handles btnConfig.Click
         rig.Configure(Me)
     End Sub
 
@@ -154,7 +154,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub lblrigfreqA_DoubleClick(sender As Object, e As EventArgs) Handles lblFreqA.DoubleClick
+    Private Sub lblFreqA_DoubleClick(sender As Object, e As EventArgs) Handles lblFreqA.DoubleClick
         Dim sf As New FreqBox
         If sf.ShowDialog(Me) = DialogResult.OK Then
             Dim value As String = sf.Freq
@@ -164,7 +164,7 @@ Public Class Form1
                     ' example "7.0745" becomes 7074500.
                     Dim nv As Int64 = CDbl(value) * 1000000
                     ' The second argument picks the VFO: 0 is the A row and 1 is the B row.
-                    rig.SetFreq(CDbl(nv), 0)
+                    rig.SetFreq(nv, 0)
                 Else
                     MessageBox.Show("Frequnecy is not a numerical value")
                 End If
@@ -179,7 +179,7 @@ Public Class Form1
             If value <> "" Then
                 If IsNumeric(value) Then
                     Dim nv As Int64 = CDbl(value) * 1000000
-                    rig.SetFreq(CDbl(nv), 1)
+                    rig.SetFreq(nv, 1)
                 Else
                     MessageBox.Show("Frequnecy is not a numerical value")
                 End If
@@ -230,7 +230,7 @@ Public Class Form1
         Me.Invoke(Sub()
                       lblRadioMFR.Text = mfr
                       lblRadioModel.Text = model
-                      lblRadioSatus.Text = status
+                      lblRadioStatus.Text = status
                       lblRadioVersion.Text = version
                   End Sub)
 
@@ -297,7 +297,7 @@ Public Class Form1
                 btnConfig.Enabled = True
                 lblRadioMFR.Text = ""
                 lblRadioModel.Text = ""
-                lblRadioSatus.Text = ""
+                lblRadioStatus.Text = ""
                 lblRadioVersion.Text = ""
                 lblFreqA.Text = ""
                 lblFreqB.Text = ""
@@ -311,7 +311,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Button1_Click_1(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
 
         rig.Test_Mode2String()
     End Sub
