@@ -52,8 +52,8 @@ Public Class RigJobTests
     Public Sub SetFreq_TunesAAndB()
         Dim rig As rigapi.rigAPI = RigServer.OpenRig()
         Try
-            rig.SetFreq(CDbl(7074500L), 0)
-            rig.SetFreq(CDbl(14074000L), 1)
+            rig.SetFreq(7074500L, 0)
+            rig.SetFreq(14074000L, 1)
             RigServer.WaitUpdate(rig, Function(u) u.FreqA = 7074500 AndAlso u.FreqB = 14074000)
         Finally
             rig.close()
